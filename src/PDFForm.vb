@@ -14,6 +14,11 @@ Public Class PDFForm
     Private Shared ReadOnly TableBlue As Color = New Color(225, 255, 255)
     Private Shared ReadOnly TableGray As Color = New Color(242, 242, 242)
     Private Shared ReadOnly TableBlack As Color = New Color(0, 0, 0)
+
+    Shared Sub New()
+        ' PDFsharp finds no fonts on this platform by itself; the package's failsafe resolver serves them.
+        PdfSharp.Fonts.GlobalFontSettings.FontResolver = New PdfSharp.Snippets.Font.FailsafeFontResolver()
+    End Sub
     ''' <summary>
     ''' Each call replaces the document and table fields, so one instance builds one report at a
     ''' time.
