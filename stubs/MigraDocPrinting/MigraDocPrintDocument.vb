@@ -44,7 +44,7 @@ Namespace MigraDoc.Rendering.Printing
                                     For Each Element As DocumentObject In Tbl.Rows(R).Cells(C).Elements
                                         If TypeOf Element Is Paragraph Then Text &= ParagraphText(CType(Element, Paragraph))
                                     Next
-                                    e.Graphics.DrawString(Text, PlainFont, Brushes.Black, New RectangleF(CellX, Y, CSng(Tbl.Columns(C).Width.Point), LineHeight))
+                                    e.Graphics.DrawString(Text, PlainFont, Brushes.Black, CellX, Y)
                                     CellX += CSng(Tbl.Columns(C).Width.Point)
                                 Next
                                 Y += LineHeight
