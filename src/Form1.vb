@@ -722,7 +722,7 @@ Public Class Form1
     End Sub
 
     Private Sub RemoveAllTabsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RemoveAllTabsToolStripMenuItem.Click
-        For Each Tab As TabPage In MonthlyTabControl.TabPages
+        For Each Tab As TabPage In MonthlyTabControl.TabPages.Cast(Of TabPage).ToList()
             MonthlyTabControl.TabPages.Remove(Tab)
         Next
         TabControl1.TabPages.Remove(TabPage2)
