@@ -887,6 +887,7 @@ Public Class Form1
         Dim DGName As String = "DG" & CurMonthTab
         Dim DM As TabPage = MonthlyTabControl.TabPages.Item(CurMonthTab)
         FindDG(DM)
+        SetFooterData(DG)
         Dim MonthStr As String = CurMonthTab.Replace("_", " ")
 
         Dim PageContents = "<html>" & vbCrLf
@@ -912,8 +913,7 @@ Public Class Form1
         PageContents &= MakeTable(DG) & vbCrLf
 
         PageContents &= "<table>"
-        ' These figures come from the shared counters, which hold the month most recently read,
-        ' not necessarily the selected tab.
+        ' These figures come from the shared counters, which SetFooterData filled from this tab's grid.
         PageContents &= "<tr><td style='width: 100px'>Max >= 90:</td><td style='width: 100px'>" & MaxGT90L & "</td>"
         PageContents &= "<td style='width: 100px'>Min <= 32:</td><td style='width: 100px'>" & MinLT32L & "</td></tr>" & vbCrLf
         PageContents &= "<tr><td style='width: 100px'>Max <= 32:</td><td style='width: 100px'>" & MaxLT32L & "</td>"
