@@ -55,10 +55,16 @@ Module History
         Return F
     End Function
 
-    ''' <summary>Opens the file's months on the form and makes the reports of the months named.</summary>
-    Function MakeReports(F As Form1, Path As String, ParamArray Months() As String) As Form1
+    ''' <summary>Lists the file's months on the form, as File > Open does after its dialog.</summary>
+    Function OpenFile(F As Form1, Path As String) As Form1
         F.FilePath.Text = Path
         FillTVWithMonths(F.MonthTV, GetFirstDate(Path, True), GetLastDate(Path, True))
+        Return F
+    End Function
+
+    ''' <summary>Opens the file and makes the reports of the months named.</summary>
+    Function MakeReports(F As Form1, Path As String, ParamArray Months() As String) As Form1
+        OpenFile(F, Path)
         For Each Node As TreeNode In F.MonthTV.Nodes
             Node.Checked = Months.Contains(Node.Text)
         Next

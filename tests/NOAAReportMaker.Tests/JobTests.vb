@@ -27,17 +27,13 @@ Public Class JobTests
 
     <Fact>
     Public Sub OpeningAFileListsItsMonths()
-        Dim F As Form1 = NewForm()
-        Dim Path As String = WinterFile()
-        FillTVWithMonths(F.MonthTV, GetFirstDate(Path, True), GetLastDate(Path, True))
+        Dim F As Form1 = OpenFile(NewForm(), WinterFile())
         Assert.Equal({"Jan 2025", "Feb 2025", "Mar 2025"}, F.MonthTV.Nodes.Cast(Of TreeNode).Select(Function(N) N.Text))
     End Sub
 
     <Fact>
     Public Sub MakeMonthReportIsEnabledOnlyWhileAMonthIsTicked()
-        Dim F As Form1 = NewForm()
-        Dim Path As String = WinterFile()
-        FillTVWithMonths(F.MonthTV, GetFirstDate(Path, True), GetLastDate(Path, True))
+        Dim F As Form1 = OpenFile(NewForm(), WinterFile())
         F.MonthTV.Nodes(1).Checked = True
         Assert.True(F.MakeMonthReportCmd.Enabled)
         F.MonthTV.Nodes(1).Checked = False
