@@ -13,12 +13,10 @@ Public Class INIAccess
         Dim InSection As Boolean = False
         For Each Line As String In File.ReadAllLines(Path)
             Dim T As String = Line.Trim()
-            If T.StartsWith("[") And T.EndsWith("]") Then
-                InSection = String.Equals(T.Substring(1, T.Length - 2).Trim(), Section, StringComparison.OrdinalIgnoreCase)
-            ElseIf InSection And T.Contains("=") Then
-                If String.Equals(T.Substring(0, T.IndexOf("=")).Trim(), Key, StringComparison.OrdinalIgnoreCase) Then
-                    Return T.Substring(T.IndexOf("=") + 1).Trim()
-                End If
+            If SectionName(T) IsNot Nothing Then
+                InSection = SameName(SectionName(T), Section)
+            ElseIf InSection AndAlso SameName(KeyName(T), Key) Then
+                Return T.Substring(T.IndexOf("=") + 1).Trim()
             End If
         Next
         Return ""
@@ -36,11 +34,11 @@ Public Class INIAccess
         Dim InsertAt As Integer = -1
         For I As Integer = 0 To Lines.Count - 1
             Dim T As String = Lines(I).Trim()
-            If T.StartsWith("[") And T.EndsWith("]") Then
-                InSection = String.Equals(T.Substring(1, T.Length - 2).Trim(), Section, StringComparison.OrdinalIgnoreCase)
+            If SectionName(T) IsNot Nothing Then
+                InSection = SameName(SectionName(T), Section)
                 If InSection Then InsertAt = I + 1
-            ElseIf InSection And T.Contains("=") Then
-                If String.Equals(T.Substring(0, T.IndexOf("=")).Trim(), Key, StringComparison.OrdinalIgnoreCase) Then
+            ElseIf InSection AndAlso KeyName(T) IsNot Nothing Then
+                If SameName(KeyName(T), Key) Then
                     Lines(I) = Key & "=" & Value
                     File.WriteAllLines(Path, Lines)
                     Exit Sub
@@ -55,5 +53,21 @@ Public Class INIAccess
         Lines.Insert(InsertAt, Key & "=" & Value)
         File.WriteAllLines(Path, Lines)
     End Sub
+
+    ''' <summary>The name of a [section] line, or Nothing for any other line.</summary>
+    Private Shared Function SectionName(ByVal T As String) As String
+        If T.StartsWith("[") And T.EndsWith("]") Then Return T.Substring(1, T.Length - 2).Trim()
+        Return Nothing
+    End Function
+
+    ''' <summary>The key of a key=value line, or Nothing for any other line.</summary>
+    Private Shared Function KeyName(ByVal T As String) As String
+        If T.Contains("=") Then Return T.Substring(0, T.IndexOf("=")).Trim()
+        Return Nothing
+    End Function
+
+    Private Shared Function SameName(ByVal A As String, ByVal B As String) As Boolean
+        Return String.Equals(A, B, StringComparison.OrdinalIgnoreCase)
+    End Function
 
 End Class
