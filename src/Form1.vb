@@ -681,7 +681,10 @@ Public Class Form1
         MonthlyTabControl.TabPages.Remove(tab)
 
         ' When no month tabs are left, the whole monthly page is hidden again.
-        If MonthlyTabControl.TabPages.Count = 0 Then TabControl1.TabPages.Remove(TabPage2)
+        If MonthlyTabControl.TabPages.Count = 0 Then
+            TabControl1.SelectedTab = TabPage1
+            TabControl1.TabPages.Remove(TabPage2)
+        End If
 
         For Each tn As TreeNode In MonthTV.Nodes
             If tn.Text = tabName Then tn.ForeColor = Drawing.Color.Black
@@ -725,6 +728,7 @@ Public Class Form1
         For Each Tab As TabPage In MonthlyTabControl.TabPages.Cast(Of TabPage).ToList()
             MonthlyTabControl.TabPages.Remove(Tab)
         Next
+        TabControl1.SelectedTab = TabPage1
         TabControl1.TabPages.Remove(TabPage2)
         For Each tn As TreeNode In MonthTV.Nodes
             tn.ForeColor = Drawing.Color.Black

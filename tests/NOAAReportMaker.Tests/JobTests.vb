@@ -87,9 +87,22 @@ Public Class JobTests
         Assert.False(F.MonthlyTabControl.TabPages.ContainsKey("Feb_2025"))
         Assert.Equal(Drawing.Color.Black, F.MonthTV.Nodes(1).ForeColor)
         Assert.Equal(Drawing.Color.Green, F.MonthTV.Nodes(0).ForeColor)
+        ' The focus inside Monthly Reports, as a click on a month's grid leaves it.
+        F.TabControl1.SelectedTab = F.TabPage2
+        F.FindDG(F.MonthlyTabControl.SelectedTab)
+        F.ActiveControl = Module1.DG
         F.RemoveAllTabsToolStripMenuItem.PerformClick()
         Assert.Equal(0, F.MonthlyTabControl.TabPages.Count)
         Assert.False(F.TabControl1.TabPages.Contains(F.TabPage2))
+        Assert.Same(F.TabPage1, F.TabControl1.SelectedTab)
+        Assert.Equal(Drawing.Color.Black, F.MonthTV.Nodes(0).ForeColor)
+        ' Remove Tab on the last month tab, the focus on the month tabs.
+        MakeReports(F, WinterFile(), "Jan 2025")
+        F.TabControl1.SelectedTab = F.TabPage2
+        F.ActiveControl = F.MonthlyTabControl
+        F.RemoveTabToolStripMenuItem.PerformClick()
+        Assert.False(F.TabControl1.TabPages.Contains(F.TabPage2))
+        Assert.Same(F.TabPage1, F.TabControl1.SelectedTab)
         Assert.Equal(Drawing.Color.Black, F.MonthTV.Nodes(0).ForeColor)
     End Sub
 
