@@ -678,6 +678,7 @@ Public Class Form1
         Dim tab = MonthlyTabControl.SelectedTab
         Dim tabName As String = tab.Name
         tabName = tabName.Replace("_", " ")
+        MonthlyTabControl.DeselectTab(tab)
         MonthlyTabControl.TabPages.Remove(tab)
 
         ' When no month tabs are left, the whole monthly page is hidden again.

@@ -83,12 +83,13 @@ Public Class JobTests
         F.ShowRecordsToolStripMenuItem.PerformClick()
         F.FindDG(F.MonthlyTabControl.TabPages("Feb_2025"))
         Assert.True(Module1.DG.Columns(16).Visible)
+        F.TabControl1.SelectedTab = F.TabPage2
         F.RemoveTabToolStripMenuItem.PerformClick()
         Assert.False(F.MonthlyTabControl.TabPages.ContainsKey("Feb_2025"))
+        Assert.True(F.MonthlyTabControl.SelectedTab.Visible)
         Assert.Equal(Drawing.Color.Black, F.MonthTV.Nodes(1).ForeColor)
         Assert.Equal(Drawing.Color.Green, F.MonthTV.Nodes(0).ForeColor)
         ' The focus inside Monthly Reports, as a click on a month's grid leaves it.
-        F.TabControl1.SelectedTab = F.TabPage2
         F.FindDG(F.MonthlyTabControl.SelectedTab)
         F.ActiveControl = Module1.DG
         F.RemoveAllTabsToolStripMenuItem.PerformClick()
