@@ -533,6 +533,10 @@ Public Class Form1
                     Dim LbName, LbState, LbCity, LbElev, LbLat, LbLong, Lb1, Lb2, Lb3, Lb4, Lb5, LBdorain As New Label
                     Lb5.Width = 200
                     LBdorain.Width = 180
+                    Lb1.Width = 180
+                    Lb2.Width = 180
+                    Lb3.Width = 180
+                    Lb4.Width = 180
                     LbName.Width = 280
                     LbCity.Width = 220
                     LbLat.Width = 180

@@ -50,4 +50,14 @@ Public Class RuleTests
         Assert.Equal(0.0, Val(Module1.DG.Rows(5).Cells(6).Value))
     End Sub
 
+    <Fact>
+    Public Sub ThresholdLabelsAreWideEnoughForTwoDigitCounts()
+        Dim Path As String = WriteHistory(#3/1/2025#, #4/2/2025#, 60, Function(T) -5.0F, Function(T) 0.0F)
+        Dim F As Form1 = MakeReports(NewForm(), Path, "Mar 2025")
+        Dim Thresholds = F.MonthlyTabControl.TabPages("Mar_2025").Controls(0).Controls.OfType(Of Label)().Where(Function(L) L.Text Like "M?? [<>]= *").ToList()
+        Assert.Equal(4, Thresholds.Count)
+        Assert.Contains(Thresholds, Function(L) L.Text = "Min <= 32.0: 31")
+        Assert.All(Thresholds, Sub(L) Assert.True(L.PreferredWidth <= L.Width, L.Text))
+    End Sub
+
 End Class
