@@ -168,7 +168,7 @@ Module Module1
             TV.Nodes.Add(SD.Date.ToString("MMM yyyy"))
             Do While SD <= LastDay
                 SD = SD.AddMonths(1)
-                If SD < LastDay Then
+                If SD.Date <= LastDay Then
                     TV.Nodes.Add(SD.Date.ToString("MMM yyyy"))
                 End If
             Loop

@@ -29,6 +29,9 @@ Public Class JobTests
     Public Sub OpeningAFileListsItsMonths()
         Dim F As Form1 = OpenFile(NewForm(), WinterFile())
         Assert.Equal({"Jan 2025", "Feb 2025", "Mar 2025"}, F.MonthTV.Nodes.Cast(Of TreeNode).Select(Function(N) N.Text))
+        ' A first record late in its month still lists the last month.
+        OpenFile(F, WriteHistory(#1/30/2025 8:00:00 AM#, #2/10/2025#, 60, Function(T) 0.0F, Function(T) 0.0F))
+        Assert.Equal({"Jan 2025", "Feb 2025"}, F.MonthTV.Nodes.Cast(Of TreeNode).Select(Function(N) N.Text))
     End Sub
 
     <Fact>
