@@ -63,11 +63,12 @@ Module Module1
                 End If
             Else
                 If MyDateD > RawDate Then
-                    ' More than a day off, so jump 100 records toward the target; the 8 again
+                    ' More than a day past the target, so jump 100 records back; the 8 again
                     ' undoes the date read.
                     BR.BaseStream.Position = BR.BaseStream.Position - (RecsPer * 100) - 8
                 Else
-                    BR.BaseStream.Position = BR.BaseStream.Position + (RecsPer * 100) - 8
+                    ' More than a day before it: the walk below steps forward from here.
+                    FoundIt = True
                 End If
             End If
         End While

@@ -41,6 +41,16 @@ Public Class RuleTests
     End Sub
 
     <Fact>
+    Public Sub TheMonthsFirstRecordIsFoundAcrossAGapInTheFile()
+        Dim Path As String = WriteHistory(#1/15/2025#, #2/19/2025 11:00:00 PM#, 60, Function(T) 0.0F, Function(T) 0.0F)
+        Dim Later As String = WriteHistory(#2/22/2025#, #5/10/2025#, 60, Function(T) 0.0F, Function(T) 0.0F)
+        File.WriteAllBytes(Path, File.ReadAllBytes(Path).Concat(File.ReadAllBytes(Later)).ToArray())
+        Dim Search = Threading.Tasks.Task.Run(Function() FindBeginMonthRecord(Path, ShortDatetoDouble("Mar 2025"), GetFirstDate(Path, False)))
+        Assert.True(Search.Wait(10000), "the search does not end")
+        Assert.Equal(CLng((36 * 24 + 7 * 24) * RecsPer), CLng(Search.Result))
+    End Sub
+
+    <Fact>
     Public Sub RainIsMeasuredFromTheLowerReadingWhenTheCounterDrops()
         Dim Path As String = WriteHistory(#3/1/2025#, #4/2/2025#, 60, Function(T) 10.0F,
             Function(T) If(T < #3/5/2025 12:00:00 PM#, 20.0F, If(T < #3/5/2025 8:00:00 PM#, 0.0F, 5.08F)))
