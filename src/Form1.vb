@@ -140,9 +140,9 @@ Public Class Form1
             Dim SunHits As Integer = 0
 
             'Loop until we hit our end date
-            While (Reader.BaseStream.Position < Reader.BaseStream.Length) And MoreRecords
+            While MoreRecords
                 'Read the first 8 bytes to see if the date of the record is for our day range
-                DateStamp = Reader.ReadDouble()
+                If Reader.BaseStream.Position < Reader.BaseStream.Length Then DateStamp = Reader.ReadDouble() Else DateStamp = TomorrowDate
                 'Use DateStamp to debug when needed.
                 If DateStamp >= TodayDate And DateStamp < TomorrowDate Then
                     'Is it for today?
@@ -353,7 +353,7 @@ Public Class Form1
                     MyDG.Rows.Add()
                     ' The first record at or after the next month's start writes the last day's
                     ' row and ends the loop. That record's remaining fields are left unread. The
-                    ' final day is written only on this path.
+                    ' end of the file takes this path too, so the file's last day gets its row.
                     MyDG.Rows(MyDG.Rows.Count - 1).Cells(0).Value = i
                     MyDG.Rows(MyDG.Rows.Count - 1).Cells(1).Value = Math.Round(TotalOutdoorTemp / SunHits, 1)
                     MyDG.Rows(MyDG.Rows.Count - 1).Cells(2).Value = Math.Round(DayHighOutTemp, 1)

@@ -51,6 +51,16 @@ Public Class RuleTests
     End Sub
 
     <Fact>
+    Public Sub TheLastDayOfTheFileGetsItsRow()
+        Dim Path As String = WriteHistory(#1/1/2025#, #1/31/2025 11:00:00 PM#, 60, Function(T) CSng(T.Day), Function(T) 0.0F)
+        Dim F As Form1 = MakeReports(NewForm(), Path, "Jan 2025")
+        F.FindDG(F.MonthlyTabControl.TabPages("Jan_2025"))
+        Assert.Equal(32, Module1.DG.Rows.Count)
+        Assert.Equal(31, Module1.DG.Rows(30).Cells(0).Value)
+        Assert.Equal(87.8, Module1.DG.Rows(30).Cells(2).Value)    ' 31 °C
+    End Sub
+
+    <Fact>
     Public Sub RainIsMeasuredFromTheLowerReadingWhenTheCounterDrops()
         Dim Path As String = WriteHistory(#3/1/2025#, #4/2/2025#, 60, Function(T) 10.0F,
             Function(T) If(T < #3/5/2025 12:00:00 PM#, 20.0F, If(T < #3/5/2025 8:00:00 PM#, 0.0F, 5.08F)))
