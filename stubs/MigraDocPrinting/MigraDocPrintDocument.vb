@@ -31,7 +31,22 @@ Namespace MigraDoc.Rendering.Printing
                     Dim X As Single = CSng(Info.LayoutInfo.ContentArea.X.Point)
                     Dim Y As Single = CSng(Info.LayoutInfo.ContentArea.Y.Point)
                     If TypeOf Info.DocumentObject Is Paragraph Then
-                        e.Graphics.DrawString(ParagraphText(CType(Info.DocumentObject, Paragraph)), PlainFont, Brushes.Black, X, Y)
+                        ' A paragraph split over pages has a part on each: its lines are shared out
+                        ' over the parts by their heights, and this page draws only its own share.
+                        Dim Lines() As String = ParagraphText(CType(Info.DocumentObject, Paragraph)).Split(CChar(vbLf))
+                        Dim Before As Double = 0, Total As Double = 0
+                        For P As Integer = 1 To Renderer.FormattedDocument.PageCount
+                            For Each Part As RenderInfo In Renderer.GetRenderInfoFromPage(P)
+                                If Part.DocumentObject Is Info.DocumentObject Then
+                                    If P < pageNumber Then Before += Part.LayoutInfo.ContentArea.Height.Point
+                                    Total += Part.LayoutInfo.ContentArea.Height.Point
+                                End If
+                            Next
+                        Next
+                        Dim Share As Double = If(Total > 0, Lines.Length / Total, 0)
+                        Dim First As Integer = CInt(Before * Share)
+                        Dim Count As Integer = CInt((Before + Info.LayoutInfo.ContentArea.Height.Point) * Share) - First
+                        e.Graphics.DrawString(String.Join(vbLf, Lines, First, Count), PlainFont, Brushes.Black, X, Y)
                     ElseIf TypeOf Info.DocumentObject Is Table Then
                         Dim Tbl As Table = CType(Info.DocumentObject, Table)
                         Dim Rows As TableFormatInfo = CType(Info.FormatInfo, TableFormatInfo)
