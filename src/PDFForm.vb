@@ -54,7 +54,7 @@ Public Class PDFForm
 
     End Sub
 
-    Private Sub CreateMonthPage(ByVal frm As DataGridView, ByVal Mth As String)
+    Private Sub CreateMonthPage(ByVal DG As DataGridView, ByVal Mth As String)
 
         Dim section As Section = document.AddSection
         Dim i, hp, wp As Integer

@@ -121,13 +121,18 @@ Public Class JobTests
 
     <Fact>
     Public Sub SaveWritesTheMonthAsAPdf()
-        Dim F As Form1 = MakeReports(NewForm(), WinterFile(), "Feb 2025")
+        Dim F As Form1 = MakeReports(NewForm(), WinterFile(), "Jan 2025", "Feb 2025")
         F.FindDG(F.MonthlyTabControl.TabPages("Feb_2025"))
         Dim Path As String = IO.Path.GetTempFileName() & ".pdf"
         SaveDoc(Module1.DG, "Feb_2025", Path)
         Using Pdf = PdfSharp.Pdf.IO.PdfReader.Open(Path, PdfSharp.Pdf.IO.PdfDocumentOpenMode.Import)
             Assert.True(Pdf.PageCount >= 1)
         End Using
+        ' The table comes from the grid handed in, not from the grid found last.
+        Dim Feb As DataGridView = Module1.DG
+        F.FindDG(F.MonthlyTabControl.TabPages("Jan_2025"))
+        Dim Doc = New PDFForm().CreateMonthDocument(Feb, "Feb_2025")
+        Assert.Equal(30, Doc.Sections(0).Elements.OfType(Of MigraDoc.DocumentObjectModel.Tables.Table)().First().Rows.Count)
     End Sub
 
     <Fact>
