@@ -879,13 +879,15 @@ Public Class Form1
             Dim DM As TabPage = MonthlyTabControl.TabPages.Item(CurMonthTab)
             FindDG(DM)
             Dim pdoc As New MigraDoc.Rendering.Printing.MigraDocPrintDocument
-            ' With no dot, ".pdf" is appended. With a dot but no ".pdf", everything from the first
-            ' dot is replaced, so "march.txt" becomes "march.pdf".
-            If InStr(SGD, ".") = 0 Then
+            ' Only the file name is looked at, not its folder. With no dot, ".pdf" is appended. With
+            ' a dot but not ending in ".pdf" (in any case), everything from the name's first dot is
+            ' replaced, so "march.txt" becomes "march.pdf".
+            Dim SName As String = IO.Path.GetFileName(SGD)
+            If InStr(SName, ".") = 0 Then
                 SGD = SGD & ".pdf"
-            ElseIf InStr(SGD, ".pdf") = 0 Then
+            ElseIf Not SName.ToLower.EndsWith(".pdf") Then
                 MsgBox("Only PDF is allowed as an extension.  Fixing the filename")
-                SGD = Mid(SGD, 1, InStr(SGD, ".") - 1) & ".pdf"
+                SGD = IO.Path.Combine(IO.Path.GetDirectoryName(SGD), Mid(SName, 1, InStr(SName, ".") - 1) & ".pdf")
             End If
             SaveDoc(DG, CurMonthTab, SGD)
         End If
