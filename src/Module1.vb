@@ -139,13 +139,12 @@ Module Module1
             Dim SD As DateTime = StartDate
             Dim ED As DateTime = EndDate
             CLB.Items.Clear()
-            ' The start month is always listed; later months are listed only while the same day of
-            ' the month stays before EndDate. For example, Jan 15 to Mar 10 lists Jan and Feb
-            ' only.
+            ' The start month is always listed; later months are listed while their first day is
+            ' not after EndDate. For example, Jan 15 to Mar 10 lists Jan, Feb and Mar.
             CLB.Items.Add(SD.Date.ToString("MMM yyyy"))
             Do While SD < ED
                 SD = SD.AddMonths(1)
-                If SD < ED Then
+                If SD.AddDays(1 - SD.Day).Date <= ED Then
                     CLB.Items.Add(SD.Date.ToString("MMM yyyy"))
                 End If
             Loop

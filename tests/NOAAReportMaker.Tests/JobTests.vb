@@ -32,6 +32,10 @@ Public Class JobTests
         ' A first record late in its month still lists the last month.
         OpenFile(F, WriteHistory(#1/30/2025 8:00:00 AM#, #2/10/2025#, 60, Function(T) 0.0F, Function(T) 0.0F))
         Assert.Equal({"Jan 2025", "Feb 2025"}, F.MonthTV.Nodes.Cast(Of TreeNode).Select(Function(N) N.Text))
+        ' The check box list does the same.
+        Dim CLB As New CheckedListBox
+        FillCBWithMonths(CLB, #1/15/2025#, #3/10/2025#)
+        Assert.Equal({"Jan 2025", "Feb 2025", "Mar 2025"}, CLB.Items.Cast(Of String))
     End Sub
 
     <Fact>
