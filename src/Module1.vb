@@ -55,17 +55,17 @@ Module Module1
             Dim MyDateD As Double = BR.ReadDouble()
             If Math.Abs(MyDateD - RawDate) < 1 Then
                 If MyDateD > RawDate Then
-                    ' Within a day but past the target, so back up 25 records; the extra 8 undoes
-                    ' the date just read.
-                    BR.BaseStream.Position = BR.BaseStream.Position - (RecsPer * 25) - 8
+                    ' Within a day but past the target, so back up 25 records, but not before the
+                    ' file's start; the extra 8 undoes the date just read.
+                    BR.BaseStream.Position = Math.Max(0, BR.BaseStream.Position - (RecsPer * 25) - 8)
                 Else
                     FoundIt = True
                 End If
             Else
                 If MyDateD > RawDate Then
-                    ' More than a day past the target, so jump 100 records back; the 8 again
-                    ' undoes the date read.
-                    BR.BaseStream.Position = BR.BaseStream.Position - (RecsPer * 100) - 8
+                    ' More than a day past the target, so jump 100 records back, but not before
+                    ' the file's start; the 8 again undoes the date read.
+                    BR.BaseStream.Position = Math.Max(0, BR.BaseStream.Position - (RecsPer * 100) - 8)
                 Else
                     ' More than a day before it: the walk below steps forward from here.
                     FoundIt = True
