@@ -78,10 +78,11 @@ Public Class Form1
     ''' byte position and must fall on the start of a record, or every field after it is misread.
     ''' </summary>
     Sub ReadMonth(ByVal MyDG As DataGridView, ByVal Path As String, ByVal StartRec As Long, ByVal Month As String)
+        Dim Reader As BinaryReader = Nothing
         Try
             Dim TimeStep As Double = GetTimeStep(Path)
             'Read in the records for the month that we want
-            Dim Reader As New BinaryReader(System.IO.File.OpenRead(Path))
+            Reader = New BinaryReader(System.IO.File.OpenRead(Path))
 
             'Set the beginning record
             Reader.BaseStream.Position = StartRec
@@ -457,7 +458,9 @@ Public Class Form1
             SetFooterData(MyDG)
 
         Catch ex As Exception
-            Console.WriteLine(ex.Message)
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
+        Finally
+            If Reader IsNot Nothing Then Reader.Close()
         End Try
 
 

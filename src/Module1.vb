@@ -16,6 +16,7 @@ Module Module1
         Dim BR As New IO.BinaryReader(IO.File.OpenRead(FileName))
         BR.BaseStream.Position = 0
         Dim MyDateD As Double = BR.ReadDouble()
+        BR.Close()
         Dim MyDate As DateTime = DateTime.FromOADate(MyDateD)
         If GetFullDate Then
             Return MyDate
@@ -28,6 +29,7 @@ Module Module1
         ' The last record starts RecsPer bytes before the end of the file.
         BR.BaseStream.Position = BR.BaseStream.Length - RecsPer
         Dim MyDateD As Double = BR.ReadDouble()
+        BR.Close()
         Dim MyDate As DateTime = DateTime.FromOADate(MyDateD)
         If GetFullDate Then
             Return MyDate
@@ -38,6 +40,7 @@ Module Module1
     Function GetTimeStep(FileName As String) As Double
         Dim BR As New IO.BinaryReader(IO.File.OpenRead(FileName))
         Dim PosPerMin As Double = (BR.BaseStream.Length / RecsPer)
+        BR.Close()
         ' Days per record, from the span between the first and last dates divided by the record
         ' count. For example, a file of 56 * 1440 bytes holding one day of data gives 1/1440 day
         ' per record.
@@ -86,6 +89,7 @@ Module Module1
                 BR.BaseStream.Position = MarkP
             End If
         End While
+        BR.Close()
         ' Byte offset of the first record dated at or after RawDate, always a multiple of RecsPer
         ' when the search started aligned.
         Return (MarkP)
