@@ -660,14 +660,14 @@ Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' Columns 3, 5 and 9 hold time strings and are compared as times. Every other column is
+    ''' Columns 3, 5, 9, 12 and 14 hold time strings and are compared as times. Every other column is
     ''' compared with Val, so "--" and empty cells sort as 0.
     ''' </summary>
     Sub SortHandler(sender As Object, e As System.Windows.Forms.DataGridViewSortCompareEventArgs)
         'make sure our dgs can sort properly
         Try
             'Times:
-            If e.Column.Index = 3 Or e.Column.Index = 5 Or e.Column.Index = 9 Then
+            If e.Column.Index = 3 Or e.Column.Index = 5 Or e.Column.Index = 9 Or e.Column.Index = 12 Or e.Column.Index = 14 Then
                 e.SortResult = DateTime.Compare(e.CellValue1, e.CellValue2)
                 e.Handled = True
             Else
