@@ -98,29 +98,29 @@ Public Class Form1
             Dim DayCount As Integer
             Dim MoreRecords As Boolean = True
             'Placeholders
-            Dim Dy, HeadsUp As Date
-            Dim TodayDate, TomorrowDate As Double
-            ' Month is parsed to the first instant of the month. TodayDate and TomorrowDate hold
+            Dim Dy, StampDate As Date
+            Dim MonthStart, NextMonthStart As Double
+            ' Month is parsed to the first instant of the month. MonthStart and NextMonthStart hold
             ' the OLE Automation dates of the start of this month and the start of the next, so
             ' the range is the whole month, not one day.
             Dy = CDate(Month)
-            TodayDate = Dy.ToOADate
+            MonthStart = Dy.ToOADate
             Dy = Dy.AddMonths(1)
-            TomorrowDate = Dy.ToOADate()
+            NextMonthStart = Dy.ToOADate()
 
             'We're working with one day of data at a time, so we have to hold our highs & lows
             Dim DayHighWindSpeed As Double = 0.0
             Dim DayHighWindTime As String = ""
             Dim DayHighOutHum As Double = -100
-            Dim DayHighOutLowHum As Double = 100
+            Dim DayLowOutHum As Double = 100
             Dim DayHighOutHumTime As String = ""
-            Dim DayHighOutLowHumHT As String = ""
+            Dim DayLowOutHumTime As String = ""
             'Holding arrays are necessary when two days (or months) may have the same high and/or low value
             Dim HoldHighArr As New ArrayList
             ' Starting values lie outside any real reading, so the first record of a day always
             ' replaces them. Humidity uses -100 and 100 for the same reason.
             Dim DayHighOutTemp As Double = -1000.0
-            Dim DayHighOutLowtemp As Double = 1000.0
+            Dim DayLowOutTemp As Double = 1000.0
 
             'Rain our holding variables
             MaxGT90L = 0
@@ -138,22 +138,22 @@ Public Class Form1
             Dim OutTLow As String = ""
             Dim DayWinDirs As New Hashtable
             Dim FirstRainOfDay As Boolean = False
-            Dim SunHits As Integer = 0
+            Dim DayRecords As Integer = 0
 
             'Loop until we hit our end date
             While MoreRecords
                 'Read the first 8 bytes to see if the date of the record is for our day range
-                If Reader.BaseStream.Position < Reader.BaseStream.Length Then DateStamp = Reader.ReadDouble() Else DateStamp = TomorrowDate
+                If Reader.BaseStream.Position < Reader.BaseStream.Length Then DateStamp = Reader.ReadDouble() Else DateStamp = NextMonthStart
                 'Use DateStamp to debug when needed.
-                If DateStamp >= TodayDate And DateStamp < TomorrowDate Then
-                    'Is it for today?
-                    HeadsUp = Date.FromOADate(DateStamp)
-                    Dim Day As Integer = HeadsUp.Day
+                If DateStamp >= MonthStart And DateStamp < NextMonthStart Then
+                    'Is it in this month?
+                    StampDate = Date.FromOADate(DateStamp)
+                    Dim Day As Integer = StampDate.Day
                     ' A record whose day number is higher than i closes the day being accumulated.
                     ' This check runs before the record's fields are read, so the record that
                     ' crosses midnight is counted in the new day. A day with no records gets no
                     ' row, except for the leading days filled in below.
-                    If Day > i And DateStamp >= TodayDate And DateStamp < TomorrowDate Then '(check for the next day in case we go past midnight)
+                    If Day > i And DateStamp >= MonthStart And DateStamp < NextMonthStart Then '(check for the next day in case we go past midnight)
                         'Do our calculations and clean up stuff
                         If i = 0 Then
                             'Hit our first day.  Clean out the table
@@ -180,12 +180,12 @@ Public Class Form1
                             'Update the DG with our values
                             MyDG.Rows.Add()
                             MyDG.Rows(MyDG.Rows.Count - 1).Cells(0).Value = i
-                            ' SunHits is at least 1 here, because the record that opened day i was
+                            ' DayRecords is at least 1 here, because the record that opened day i was
                             ' counted after the reset.
-                            MyDG.Rows(MyDG.Rows.Count - 1).Cells(1).Value = Math.Round(TotalOutdoorTemp / SunHits, 1)
+                            MyDG.Rows(MyDG.Rows.Count - 1).Cells(1).Value = Math.Round(TotalOutdoorTemp / DayRecords, 1)
                             MyDG.Rows(MyDG.Rows.Count - 1).Cells(2).Value = Math.Round(DayHighOutTemp, 1)
                             MyDG.Rows(MyDG.Rows.Count - 1).Cells(3).Value = OutTHigh
-                            MyDG.Rows(MyDG.Rows.Count - 1).Cells(4).Value = Math.Round(DayHighOutLowtemp, 1)
+                            MyDG.Rows(MyDG.Rows.Count - 1).Cells(4).Value = Math.Round(DayLowOutTemp, 1)
                             MyDG.Rows(MyDG.Rows.Count - 1).Cells(5).Value = OutTLow
                             'Precip - keep track of how many days with rain
                             If PrecipToday > 0 Then
@@ -202,13 +202,13 @@ Public Class Form1
                                 MaxRainL = PrecipToday
                                 ' The date of day i is the month start plus i - 1 days, so i = 5
                                 ' gives the 5th.
-                                HeadsUp = DateAdd(DateInterval.Day, i - 1, Date.FromOADate(TodayDate))
-                                MaxRainDate = HeadsUp.ToShortDateString
+                                StampDate = DateAdd(DateInterval.Day, i - 1, Date.FromOADate(MonthStart))
+                                MaxRainDate = StampDate.ToShortDateString
                             End If
 
                             ' Wind averages are rounded to whole mph, while temperatures and
                             ' humidity keep one decimal.
-                            MyDG.Rows(MyDG.Rows.Count - 1).Cells(7).Value = Math.Round(TotalOutdoorWindSpeed / SunHits, 0)
+                            MyDG.Rows(MyDG.Rows.Count - 1).Cells(7).Value = Math.Round(TotalOutdoorWindSpeed / DayRecords, 0)
                             MyDG.Rows(MyDG.Rows.Count - 1).Cells(8).Value = Math.Round(DayHighWindSpeed, 0)
 
                             'Find dominate wind direction
@@ -234,35 +234,35 @@ Public Class Form1
                             End If
                             MyDG.Rows(MyDG.Rows.Count - 1).Cells(11).Value = Math.Round(DayHighOutHum, 1)
                             MyDG.Rows(MyDG.Rows.Count - 1).Cells(12).Value = DayHighOutHumTime
-                            MyDG.Rows(MyDG.Rows.Count - 1).Cells(13).Value = Math.Round(DayHighOutLowHum, 1)
-                            MyDG.Rows(MyDG.Rows.Count - 1).Cells(14).Value = DayHighOutLowHumHT
-                            MyDG.Rows(MyDG.Rows.Count - 1).Cells(15).Value = Math.Round(TotalOutdoorHum / SunHits, 1)
-                            MyDG.Rows(MyDG.Rows.Count - 1).Cells(16).Value = SunHits
+                            MyDG.Rows(MyDG.Rows.Count - 1).Cells(13).Value = Math.Round(DayLowOutHum, 1)
+                            MyDG.Rows(MyDG.Rows.Count - 1).Cells(14).Value = DayLowOutHumTime
+                            MyDG.Rows(MyDG.Rows.Count - 1).Cells(15).Value = Math.Round(TotalOutdoorHum / DayRecords, 1)
+                            MyDG.Rows(MyDG.Rows.Count - 1).Cells(16).Value = DayRecords
                             ' The threshold counts use the day's high and low in Fahrenheit, e.g.
                             ' a high of exactly 32.0 counts as "Max <= 32".
                             If DayHighOutTemp >= 90 Then MaxGT90L = MaxGT90L + 1
                             If DayHighOutTemp <= 32 Then MaxLT32L = MaxLT32L + 1
-                            If DayHighOutLowtemp <= 32 Then MinLT32L = MinLT32L + 1
-                            If DayHighOutLowtemp <= 0 Then MinLT0L = MinLT0L + 1
+                            If DayLowOutTemp <= 32 Then MinLT32L = MinLT32L + 1
+                            If DayLowOutTemp <= 0 Then MinLT0L = MinLT0L + 1
                         End If
                         'Reset the variables for the next day
                         i = Day
-                        SunHits = 0
+                        DayRecords = 0
                         DayHighOutTemp = -1000.0
-                        DayHighOutLowtemp = 1000.0
+                        DayLowOutTemp = 1000.0
                         DayHighWindSpeed = 0.0
                         TotalOutdoorTemp = 0.0
                         LastRain = 0.0
                         TotalOutdoorWindSpeed = 0.0
                         TempPSTotal = 0.0
                         DayHighOutHum = -100
-                        DayHighOutLowHum = 100
+                        DayLowOutHum = 100
                         TotalOutdoorHum = 0.0
                         DayWinDirs.Clear()
                     End If 'day check
                 End If 'yesterday midpoint check
                 'Are we done?
-                If DateStamp < TomorrowDate Then
+                If DateStamp < NextMonthStart Then
                     'Nope!  Carry on with next record
 
                     If i = 2 Then GoodReturn = GoodReturn
@@ -307,32 +307,32 @@ Public Class Form1
 
                         If .WindGust > DayHighWindSpeed Then
                             DayHighWindSpeed = .WindGust
-                            HeadsUp = Date.FromOADate(.DateStamp)
-                            DayHighWindTime = HeadsUp.ToLongTimeString
+                            StampDate = Date.FromOADate(.DateStamp)
+                            DayHighWindTime = StampDate.ToLongTimeString
                         End If
 
                         If .OutdoorTemp > DayHighOutTemp Then
                             DayHighOutTemp = .OutdoorTemp
-                            HeadsUp = Date.FromOADate(.DateStamp)
-                            OutTHigh = HeadsUp.ToLongTimeString
+                            StampDate = Date.FromOADate(.DateStamp)
+                            OutTHigh = StampDate.ToLongTimeString
                         End If
 
-                        If .OutdoorTemp < DayHighOutLowtemp Then
-                            DayHighOutLowtemp = .OutdoorTemp
-                            HeadsUp = Date.FromOADate(.DateStamp)
-                            OutTLow = HeadsUp.ToLongTimeString
+                        If .OutdoorTemp < DayLowOutTemp Then
+                            DayLowOutTemp = .OutdoorTemp
+                            StampDate = Date.FromOADate(.DateStamp)
+                            OutTLow = StampDate.ToLongTimeString
                         End If
 
                         If .OutdoorHumidity > DayHighOutHum Then
                             DayHighOutHum = .OutdoorHumidity
-                            HeadsUp = Date.FromOADate(.DateStamp)
-                            DayHighOutHumTime = HeadsUp.ToLongTimeString
+                            StampDate = Date.FromOADate(.DateStamp)
+                            DayHighOutHumTime = StampDate.ToLongTimeString
                         End If
 
-                        If .OutdoorHumidity < DayHighOutLowHum Then
-                            DayHighOutLowHum = .OutdoorHumidity
-                            HeadsUp = Date.FromOADate(.DateStamp)
-                            DayHighOutLowHumHT = HeadsUp.ToLongTimeString
+                        If .OutdoorHumidity < DayLowOutHum Then
+                            DayLowOutHum = .OutdoorHumidity
+                            StampDate = Date.FromOADate(.DateStamp)
+                            DayLowOutHumTime = StampDate.ToLongTimeString
                         End If
 
                         TotalOutdoorHum = TotalOutdoorHum + .OutdoorHumidity
@@ -346,7 +346,7 @@ Public Class Form1
                             FirstRainOfDay = True
                         End If
                         GoodReturn = GoodReturn + 1
-                        SunHits = SunHits + 1
+                        DayRecords = DayRecords + 1
                     End With  'MyWR
                 Else
                     'Last record of the month, fill table and then get rid of the while loop
@@ -356,10 +356,10 @@ Public Class Form1
                     ' row and ends the loop. That record's remaining fields are left unread. The
                     ' end of the file takes this path too, so the file's last day gets its row.
                     MyDG.Rows(MyDG.Rows.Count - 1).Cells(0).Value = i
-                    MyDG.Rows(MyDG.Rows.Count - 1).Cells(1).Value = Math.Round(TotalOutdoorTemp / SunHits, 1)
+                    MyDG.Rows(MyDG.Rows.Count - 1).Cells(1).Value = Math.Round(TotalOutdoorTemp / DayRecords, 1)
                     MyDG.Rows(MyDG.Rows.Count - 1).Cells(2).Value = Math.Round(DayHighOutTemp, 1)
                     MyDG.Rows(MyDG.Rows.Count - 1).Cells(3).Value = OutTHigh
-                    MyDG.Rows(MyDG.Rows.Count - 1).Cells(4).Value = Math.Round(DayHighOutLowtemp, 1)
+                    MyDG.Rows(MyDG.Rows.Count - 1).Cells(4).Value = Math.Round(DayLowOutTemp, 1)
                     MyDG.Rows(MyDG.Rows.Count - 1).Cells(5).Value = OutTLow
                     'Precip - keep track of how many days with rain
                     Dim PrecipToday
@@ -367,8 +367,8 @@ Public Class Form1
                     If PrecipToday > 0 Then DaysOfRainL = DaysOfRainL + 1
                     If PrecipToday > MaxRainL Then
                         MaxRainL = PrecipToday
-                        HeadsUp = DateAdd(DateInterval.Day, i - 1, Date.FromOADate(TodayDate))
-                        MaxRainDate = HeadsUp.ToShortDateString
+                        StampDate = DateAdd(DateInterval.Day, i - 1, Date.FromOADate(MonthStart))
+                        MaxRainDate = StampDate.ToShortDateString
                     End If
 
                     MyDG.Rows(MyDG.Rows.Count - 1).Cells(6).Value = FormatNumber(PrecipToday, 2)
@@ -377,7 +377,7 @@ Public Class Form1
                     Else
                         MyDG.Rows(MyDG.Rows.Count - 1).Cells(6).Style.ForeColor = Drawing.Color.Black
                     End If
-                    MyDG.Rows(MyDG.Rows.Count - 1).Cells(7).Value = Math.Round(TotalOutdoorWindSpeed / SunHits, 0)
+                    MyDG.Rows(MyDG.Rows.Count - 1).Cells(7).Value = Math.Round(TotalOutdoorWindSpeed / DayRecords, 0)
                     MyDG.Rows(MyDG.Rows.Count - 1).Cells(8).Value = Math.Round(DayHighWindSpeed, 0)
                     'Find dominate wind direction
                     If DayHighWindSpeed > 0 Then
@@ -397,10 +397,10 @@ Public Class Form1
                     End If
                     MyDG.Rows(MyDG.Rows.Count - 1).Cells(11).Value = Math.Round(DayHighOutHum, 1)
                     MyDG.Rows(MyDG.Rows.Count - 1).Cells(12).Value = DayHighOutHumTime
-                    MyDG.Rows(MyDG.Rows.Count - 1).Cells(13).Value = Math.Round(DayHighOutLowHum, 1)
-                    MyDG.Rows(MyDG.Rows.Count - 1).Cells(14).Value = DayHighOutLowHumHT
-                    MyDG.Rows(MyDG.Rows.Count - 1).Cells(15).Value = Math.Round(TotalOutdoorHum / SunHits, 1)
-                    MyDG.Rows(MyDG.Rows.Count - 1).Cells(16).Value = SunHits
+                    MyDG.Rows(MyDG.Rows.Count - 1).Cells(13).Value = Math.Round(DayLowOutHum, 1)
+                    MyDG.Rows(MyDG.Rows.Count - 1).Cells(14).Value = DayLowOutHumTime
+                    MyDG.Rows(MyDG.Rows.Count - 1).Cells(15).Value = Math.Round(TotalOutdoorHum / DayRecords, 1)
+                    MyDG.Rows(MyDG.Rows.Count - 1).Cells(16).Value = DayRecords
 
                     MoreRecords = False
                 End If
@@ -416,7 +416,7 @@ Public Class Form1
             TotalsArray(1) = -1000.0
             TotalsArray(2) = 1000.0
             TotalsArray(7) = 1000.0
-            Dim TotalSunHits As Integer = 0
+            Dim DaysCounted As Integer = 0
             Dim G As Long
             For G = 0 To MyDG.Rows.Count - 1
                 ' Rows with no mean temperature are skipped. These are the leading day-only rows
@@ -433,18 +433,18 @@ Public Class Form1
                     TotalsArray(8) = TotalsArray(8) + MyDG.Rows(G).Cells(15).Value          'total average humidity
                     If MyDG.Rows(G).Cells(8).Value > TotalsArray(5) Then TotalsArray(5) = MyDG.Rows(G).Cells(8).Value     'total wind speed
                     ' This counts days included, and is the divisor for the monthly means.
-                    TotalSunHits += 1
+                    DaysCounted += 1
                 End If
             Next
-            MyDG.Rows(MyDG.Rows.Count - 1).Cells(1).Value = Math.Round(TotalsArray(0) / TotalSunHits, 1)    'mean temp
+            MyDG.Rows(MyDG.Rows.Count - 1).Cells(1).Value = Math.Round(TotalsArray(0) / DaysCounted, 1)    'mean temp
             MyDG.Rows(MyDG.Rows.Count - 1).Cells(2).Value = Math.Round(TotalsArray(1), 1)                   'highest high
             MyDG.Rows(MyDG.Rows.Count - 1).Cells(4).Value = Math.Round(TotalsArray(2), 1)                   'lowest low
             MyDG.Rows(MyDG.Rows.Count - 1).Cells(6).Value = FormatNumber(TotalsArray(3), 2)                 'total precip
-            MyDG.Rows(MyDG.Rows.Count - 1).Cells(7).Value = Math.Round(TotalsArray(4) / TotalSunHits, 1)    'mean wind
+            MyDG.Rows(MyDG.Rows.Count - 1).Cells(7).Value = Math.Round(TotalsArray(4) / DaysCounted, 1)    'mean wind
             MyDG.Rows(MyDG.Rows.Count - 1).Cells(8).Value = Math.Round(TotalsArray(5), 1)                   'highest wind
             MyDG.Rows(MyDG.Rows.Count - 1).Cells(11).Value = Math.Round(TotalsArray(6), 1)                  'highest humidity
             MyDG.Rows(MyDG.Rows.Count - 1).Cells(13).Value = Math.Round(TotalsArray(7), 1)                  'lowest humidity
-            MyDG.Rows(MyDG.Rows.Count - 1).Cells(15).Value = Math.Round(TotalsArray(8) / TotalSunHits, 1)    'mean humidity
+            MyDG.Rows(MyDG.Rows.Count - 1).Cells(15).Value = Math.Round(TotalsArray(8) / DaysCounted, 1)    'mean humidity
 
             Dim TimeFont As New Font("Microsoft Sans Serif", 8.25, FontStyle.Regular)
             Dim FooterFont As New Font("Microsoft Sans Serif", 8.25, FontStyle.Bold Or FontStyle.Italic)
