@@ -2,7 +2,7 @@ Module Module1
     ''' <summary>
     ''' Bytes per record; every record starts with its date as an 8-byte OLE Automation double.
     ''' </summary>
-    Public RecsPer As Integer = 56
+    Public BytesPerRecord As Integer = 56
     Public MaxGT90L As Integer, MaxLT32L As Integer, MinLT32L As Integer, MinLT0L As Integer, DaysOfRainL As Integer
     Public DRp01, DRp1, DR1 As Integer
     Public MaxRainL As Double, MaxRainDate As String
@@ -26,8 +26,8 @@ Module Module1
     End Function
     Function GetLastDate(FileName As String, GetFullDate As Boolean)
         Dim BR As New IO.BinaryReader(IO.File.OpenRead(FileName))
-        ' The last record starts RecsPer bytes before the end of the file.
-        BR.BaseStream.Position = BR.BaseStream.Length - RecsPer
+        ' The last record starts BytesPerRecord bytes before the end of the file.
+        BR.BaseStream.Position = BR.BaseStream.Length - BytesPerRecord
         Dim MyDateD As Double = BR.ReadDouble()
         BR.Close()
         Dim MyDate As DateTime = DateTime.FromOADate(MyDateD)
@@ -39,19 +39,19 @@ Module Module1
     End Function
     Function GetTimeStep(FileName As String) As Double
         Dim BR As New IO.BinaryReader(IO.File.OpenRead(FileName))
-        Dim PosPerMin As Double = (BR.BaseStream.Length / RecsPer)
+        Dim RecordCount As Double = (BR.BaseStream.Length / BytesPerRecord)
         BR.Close()
         ' Days per record, from the span between the first and last dates divided by the record
         ' count. For example, a file of 56 * 1440 bytes holding one day of data gives 1/1440 day
         ' per record.
-        GetTimeStep = (GetLastDate(FileName, False) - GetFirstDate(FileName, False)) / PosPerMin
+        GetTimeStep = (GetLastDate(FileName, False) - GetFirstDate(FileName, False)) / RecordCount
     End Function
     Function FindBeginMonthRecord(FileName As String, RawDate As Double, FirstTime As Double)
         Dim MarkP As Long
         Dim BR As New IO.BinaryReader(IO.File.OpenRead(FileName))
         ' Estimate the offset by assuming records are evenly spaced in time, then round down to a
         ' whole record so every read lands on a record's leading date.
-        MarkP = Int((RawDate - FirstTime) / GetTimeStep(FileName)) * RecsPer
+        MarkP = Int((RawDate - FirstTime) / GetTimeStep(FileName)) * BytesPerRecord
         BR.BaseStream.Position = MarkP
         Dim FoundIt As Boolean = False
         While (BR.BaseStream.Position < BR.BaseStream.Length) And Not (FoundIt)
@@ -60,7 +60,7 @@ Module Module1
                 If MyDateD > RawDate Then
                     ' Within a day but past the target, so back up 25 records, but not before the
                     ' file's start; the extra 8 undoes the date just read.
-                    BR.BaseStream.Position = Math.Max(0, BR.BaseStream.Position - (RecsPer * 25) - 8)
+                    BR.BaseStream.Position = Math.Max(0, BR.BaseStream.Position - (BytesPerRecord * 25) - 8)
                 Else
                     FoundIt = True
                 End If
@@ -68,7 +68,7 @@ Module Module1
                 If MyDateD > RawDate Then
                     ' More than a day past the target, so jump 100 records back, but not before
                     ' the file's start; the 8 again undoes the date read.
-                    BR.BaseStream.Position = Math.Max(0, BR.BaseStream.Position - (RecsPer * 100) - 8)
+                    BR.BaseStream.Position = Math.Max(0, BR.BaseStream.Position - (BytesPerRecord * 100) - 8)
                 Else
                     ' More than a day before it: the walk below steps forward from here.
                     FoundIt = True
@@ -85,12 +85,12 @@ Module Module1
             If MyDateD >= RawDate Then
                 Found = True
             Else
-                MarkP = MarkP + RecsPer
+                MarkP = MarkP + BytesPerRecord
                 BR.BaseStream.Position = MarkP
             End If
         End While
         BR.Close()
-        ' Byte offset of the first record dated at or after RawDate, always a multiple of RecsPer
+        ' Byte offset of the first record dated at or after RawDate, always a multiple of BytesPerRecord
         ' when the search started aligned.
         Return (MarkP)
 

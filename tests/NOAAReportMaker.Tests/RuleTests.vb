@@ -47,12 +47,12 @@ Public Class RuleTests
         File.WriteAllBytes(Path, File.ReadAllBytes(Path).Concat(File.ReadAllBytes(Later)).ToArray())
         Dim Search = Threading.Tasks.Task.Run(Function() FindBeginMonthRecord(Path, ShortDatetoDouble("Mar 2025"), GetFirstDate(Path, False)))
         Assert.True(Search.Wait(10000), "the search does not end")
-        Assert.Equal(CLng((36 * 24 + 7 * 24) * RecsPer), CLng(Search.Result))
+        Assert.Equal(CLng((36 * 24 + 7 * 24) * BytesPerRecord), CLng(Search.Result))
         ' A gap of months after the first day: the jumps back stop at the file's start.
         Path = WriteHistory(#1/31/2025#, #1/31/2025 11:00:00 PM#, 60, Function(T) 0.0F, Function(T) 0.0F)
         Later = WriteHistory(#6/1/2025#, #7/31/2025 11:00:00 PM#, 60, Function(T) 0.0F, Function(T) 0.0F)
         File.WriteAllBytes(Path, File.ReadAllBytes(Path).Concat(File.ReadAllBytes(Later)).ToArray())
-        Assert.Equal(CLng(24 * RecsPer), CLng(FindBeginMonthRecord(Path, ShortDatetoDouble("Jun 2025"), GetFirstDate(Path, False))))
+        Assert.Equal(CLng(24 * BytesPerRecord), CLng(FindBeginMonthRecord(Path, ShortDatetoDouble("Jun 2025"), GetFirstDate(Path, False))))
     End Sub
 
     <Fact>
