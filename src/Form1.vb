@@ -80,7 +80,6 @@ Public Class Form1
     Sub ReadMonth(ByVal MyDG As DataGridView, ByVal Path As String, ByVal StartRec As Long, ByVal Month As String)
         Dim Reader As BinaryReader = Nothing
         Try
-            Dim TimeStep As Double = GetTimeStep(Path)
             'Read in the records for the month that we want
             Reader = New BinaryReader(System.IO.File.OpenRead(Path))
 
@@ -93,9 +92,7 @@ Public Class Form1
             'Running values for the current day
             Dim i As Integer
             Dim YesterdaysRain, LastRain As Double
-            Dim TotalOutdoorTemp, TotalOutdoorWindSpeed, TotalOutdoorHum, TempPSTotal As Double
-            Dim GoodReturn As Long
-            Dim DayCount As Integer
+            Dim TotalOutdoorTemp, TotalOutdoorWindSpeed, TotalOutdoorHum As Double
             Dim MoreRecords As Boolean = True
             'Placeholders
             Dim Dy, StampDate As Date
@@ -115,8 +112,6 @@ Public Class Form1
             Dim DayLowOutHum As Double = 100
             Dim DayHighOutHumTime As String = ""
             Dim DayLowOutHumTime As String = ""
-            'Holding arrays are necessary when two days (or months) may have the same high and/or low value
-            Dim HoldHighArr As New ArrayList
             ' Starting values lie outside any real reading, so the first record of a day always
             ' replaces them. Humidity uses -100 and 100 for the same reason.
             Dim DayHighOutTemp As Double = -1000.0
@@ -170,13 +165,11 @@ Public Class Form1
                             'Check for today's precipitation
                             FirstRainOfDay = False
                             Dim PrecipToday
-                            Dim lastRainThisTime As Double
 
                             ' Rain for the finished day i, in inches, from the running counter.
                             ' Only a positive value counts as a day of rain or as a candidate for
                             ' the month's maximum.
                             PrecipToday = LastRain - YesterdaysRain
-                            DayCount = DayCount + 1
                             'Update the DG with our values
                             MyDG.Rows.Add()
                             MyDG.Rows(MyDG.Rows.Count - 1).Cells(0).Value = i
@@ -195,7 +188,6 @@ Public Class Form1
                                 MyDG.Rows(MyDG.Rows.Count - 1).Cells(6).Value = FormatNumber(0, 2)
                                 MyDG.Rows(MyDG.Rows.Count - 1).Cells(6).Style.ForeColor = Drawing.Color.Black
                             End If
-                            lastRainThisTime = LastRain
                             'See how much the record for days of rain is
                             If PrecipToday > 0 Then DaysOfRainL = DaysOfRainL + 1
                             If PrecipToday > MaxRainL Then
@@ -254,7 +246,6 @@ Public Class Form1
                         TotalOutdoorTemp = 0.0
                         LastRain = 0.0
                         TotalOutdoorWindSpeed = 0.0
-                        TempPSTotal = 0.0
                         DayHighOutHum = -100
                         DayLowOutHum = 100
                         TotalOutdoorHum = 0.0
@@ -265,7 +256,6 @@ Public Class Form1
                 If DateStamp < NextMonthStart Then
                     'Nope!  Carry on with next record
 
-                    If i = 2 Then GoodReturn = GoodReturn
 
                     ' All twelve 4-byte fields are read even for records before the month starts,
                     ' because that is what moves the stream to the next record. Values from those
@@ -345,7 +335,6 @@ Public Class Form1
                             YesterdaysRain = .TotalRainfall / 25.4
                             FirstRainOfDay = True
                         End If
-                        GoodReturn = GoodReturn + 1
                         DayRecords = DayRecords + 1
                     End With  'MyWR
                 Else
@@ -446,7 +435,6 @@ Public Class Form1
             MyDG.Rows(MyDG.Rows.Count - 1).Cells(13).Value = Math.Round(TotalsArray(7), 1)                  'lowest humidity
             MyDG.Rows(MyDG.Rows.Count - 1).Cells(15).Value = Math.Round(TotalsArray(8) / DaysCounted, 1)    'mean humidity
 
-            Dim TimeFont As New Font("Microsoft Sans Serif", 8.25, FontStyle.Regular)
             Dim FooterFont As New Font("Microsoft Sans Serif", 8.25, FontStyle.Bold Or FontStyle.Italic)
 
             'Change the font for the footer row
@@ -472,7 +460,6 @@ Public Class Form1
     ''' </summary>
     Public Sub MakeMonthReportCmd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MakeMonthReportCmd.Click
         Dim ItemExists As Boolean
-        Dim TextFont As New Font("Microsoft Sans Serif", 8.25, FontStyle.Regular)
         Dim FooterFont As New Font("Microsoft Sans Serif", 8.25, FontStyle.Bold Or FontStyle.Italic)
 
         Dim oldcursor As Cursor = Cursor
@@ -795,7 +782,6 @@ Public Class Form1
 
     Sub PrintActMonth_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim CurMonthTab As String = MonthlyTabControl.SelectedTab.Name
-        Dim DGName As String = "DG" & CurMonthTab
         Dim DM As TabPage = MonthlyTabControl.TabPages.Item(CurMonthTab)
         FindDG(DM)
         If PrintDialog.ShowDialog() = Windows.Forms.DialogResult.OK Then
@@ -845,7 +831,6 @@ Public Class Form1
 
     Private Sub PrintToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PrintToolStripMenuItem.Click
         Dim CurMonthTab As String = MonthlyTabControl.SelectedTab.Name
-        Dim DGName As String = "DG" & CurMonthTab
         Dim DM As TabPage = MonthlyTabControl.TabPages.Item(CurMonthTab)
         FindDG(DM)
         If PrintDialog.ShowDialog() = Windows.Forms.DialogResult.OK Then
@@ -860,7 +845,6 @@ Public Class Form1
 
     Private Sub PrintPreviewToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PrintPreviewToolStripMenuItem.Click
         Dim CurMonthTab As String = MonthlyTabControl.SelectedTab.Name
-        Dim DGName As String = "DG" & CurMonthTab
         Dim DM As TabPage = MonthlyTabControl.TabPages.Item(CurMonthTab)
         FindDG(DM)
 
@@ -878,10 +862,8 @@ Public Class Form1
         Dim SGD As String = GetSaveFilename("", 1)
         If Not SGD = "" Then
             Dim CurMonthTab As String = MonthlyTabControl.SelectedTab.Name
-            Dim DGName As String = "DG" & CurMonthTab
             Dim DM As TabPage = MonthlyTabControl.TabPages.Item(CurMonthTab)
             FindDG(DM)
-            Dim pdoc As New MigraDoc.Rendering.Printing.MigraDocPrintDocument
             ' Only the file name is looked at, not its folder. With no dot, ".pdf" is appended. With
             ' a dot but not ending in ".pdf" (in any case), everything from the name's first dot is
             ' replaced, so "march.txt" becomes "march.pdf".
@@ -898,7 +880,6 @@ Public Class Form1
 
     Private Sub MakeWebpageToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MakeWebpageToolStripMenuItem.Click
         Dim CurMonthTab As String = MonthlyTabControl.SelectedTab.Name
-        Dim DGName As String = "DG" & CurMonthTab
         Dim DM As TabPage = MonthlyTabControl.TabPages.Item(CurMonthTab)
         FindDG(DM)
         SetFooterData(DG)

@@ -102,10 +102,8 @@ Module Module1
         Return (CDate(ShortDate).ToOADate)
     End Function
     Function GetFilename(FilterInd As Integer, Optional InitialDir As String = "", Optional Multi As Boolean = False, Optional CheckFileExists As Boolean = True) As String
-        Dim Response, FName As String
+        Dim Response As String
         Response = ""
-        FName = ""
-        Dim CurDir As String = ""
         Try
             Dim OFD As OpenFileDialog = Form1.odlgFile
             With OFD
@@ -263,7 +261,6 @@ Module Module1
 
     End Sub
     Public Function MakeTable(grid As DataGridView) As String
-        Dim Rows = grid.Rows.Count
         Dim TMPStr As String
         Dim ColCount As Integer, RowCount As Integer
         TMPStr = "<table class='maintable'>"

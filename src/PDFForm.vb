@@ -57,15 +57,14 @@ Public Class PDFForm
     Private Sub CreateMonthPage(ByVal DG As DataGridView, ByVal Mth As String)
 
         Dim section As Section = document.AddSection
-        Dim i, hp, wp As Integer
+        Dim i, hp As Integer
         Dim itm As Integer
         Dim r As Integer
         Dim c As Integer
 
         If Form1.PrintDocument.DefaultPageSettings.Landscape = True Then
             section.PageSetup.Orientation = Orientation.Landscape
-            ' PrintDocument sizes and margins are in hundredths of an inch, so hp and wp are too.
-            wp = Form1.PrintDocument.DefaultPageSettings.PaperSize.Width - (Form1.PrintDocument.DefaultPageSettings.Margins.Bottom) - (Form1.PrintDocument.DefaultPageSettings.Margins.Top)
+            ' PrintDocument sizes and margins are in hundredths of an inch, so hp is too.
             hp = Form1.PrintDocument.DefaultPageSettings.PaperSize.Height - (Form1.PrintDocument.DefaultPageSettings.Margins.Left) - (Form1.PrintDocument.DefaultPageSettings.Margins.Right)
             section.PageSetup.FooterDistance = 0
             ' Hundredths of an inch become points through /100*72, so a 100 margin gives 72
@@ -82,7 +81,6 @@ Public Class PDFForm
             ' In portrait hp is paper width less left and right margins, e.g. 850 - 100 - 100 =
             ' 650, and the column widths are fitted to it.
             hp = Form1.PrintDocument.DefaultPageSettings.PaperSize.Width - (Form1.PrintDocument.DefaultPageSettings.Margins.Left) - (Form1.PrintDocument.DefaultPageSettings.Margins.Right)
-            wp = Form1.PrintDocument.DefaultPageSettings.PaperSize.Height - (Form1.PrintDocument.DefaultPageSettings.Margins.Bottom) - (Form1.PrintDocument.DefaultPageSettings.Margins.Top)
             ' This is 54 points, or 0.75 inch, in portrait, against 0 in landscape.
             section.PageSetup.FooterDistance = 54
             section.PageSetup.LeftMargin = (Form1.PrintDocument.DefaultPageSettings.Margins.Left / 100) * 72 +
@@ -143,8 +141,6 @@ Public Class PDFForm
 
 
         Dim colwidth() As Integer
-        ReDim colwidth(12)
-        ReDim colwidth((DG.ColumnCount) - 1)
 
         colwidth = GetHeaderWidths(DG, DG.ColumnCount - 1, hp)
 
