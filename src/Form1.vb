@@ -859,22 +859,22 @@ Public Class Form1
     End Sub
 
     Private Sub SaveToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveToolStripMenuItem.Click
-        Dim SGD As String = GetSaveFilename("", 1)
-        If Not SGD = "" Then
+        Dim SavePath As String = GetSaveFilename("", 1)
+        If Not SavePath = "" Then
             Dim CurMonthTab As String = MonthlyTabControl.SelectedTab.Name
             Dim DM As TabPage = MonthlyTabControl.TabPages.Item(CurMonthTab)
             FindDG(DM)
             ' Only the file name is looked at, not its folder. With no dot, ".pdf" is appended. With
             ' a dot but not ending in ".pdf" (in any case), everything from the name's first dot is
             ' replaced, so "march.txt" becomes "march.pdf".
-            Dim SName As String = IO.Path.GetFileName(SGD)
+            Dim SName As String = IO.Path.GetFileName(SavePath)
             If InStr(SName, ".") = 0 Then
-                SGD = SGD & ".pdf"
+                SavePath = SavePath & ".pdf"
             ElseIf Not SName.ToLower.EndsWith(".pdf") Then
                 MsgBox("Only PDF is allowed as an extension.  Fixing the filename")
-                SGD = IO.Path.Combine(IO.Path.GetDirectoryName(SGD), Mid(SName, 1, InStr(SName, ".") - 1) & ".pdf")
+                SavePath = IO.Path.Combine(IO.Path.GetDirectoryName(SavePath), Mid(SName, 1, InStr(SName, ".") - 1) & ".pdf")
             End If
-            SaveDoc(DG, CurMonthTab, SGD)
+            SaveDoc(DG, CurMonthTab, SavePath)
         End If
     End Sub
 

@@ -315,16 +315,16 @@ Module Module1
     End Function
     Public Function GetHeaderWidths(DG As DataGridView, LastCol As Integer, TxtWidth As Integer)
         Dim RVal(LastCol) As Integer
-        Dim R, C2 As Integer
-        Dim TV As Integer = 0
+        Dim Scale, C2 As Integer
+        Dim TotalLen As Integer = 0
         For C = 0 To LastCol
-            TV = TV + Math.Max(Len(CStr(DG.Rows(0).Cells(C).Value)), Len(DG.Columns(C).HeaderText))
+            TotalLen = TotalLen + Math.Max(Len(CStr(DG.Rows(0).Cells(C).Value)), Len(DG.Columns(C).HeaderText))
         Next
-        ' R is an Integer, so the scale is rounded. For example, lengths 5, 10 and 5 with TxtWidth
-        ' 400 give TV 20, R 20 and widths 100, 200 and 100.
-        R = TxtWidth / TV
+        ' Scale is an Integer, so it is rounded. For example, lengths 5, 10 and 5 with TxtWidth
+        ' 400 give TotalLen 20, Scale 20 and widths 100, 200 and 100.
+        Scale = TxtWidth / TotalLen
         For C2 = 0 To LastCol
-            RVal(C2) = Math.Max(Len(CStr(DG.Rows(0).Cells(C2).Value)), Len(DG.Columns(C2).HeaderText)) * R
+            RVal(C2) = Math.Max(Len(CStr(DG.Rows(0).Cells(C2).Value)), Len(DG.Columns(C2).HeaderText)) * Scale
         Next
         Return (RVal)
     End Function

@@ -57,15 +57,15 @@ Public Class PDFForm
     Private Sub CreateMonthPage(ByVal DG As DataGridView, ByVal Mth As String)
 
         Dim section As Section = document.AddSection
-        Dim i, hp As Integer
+        Dim i, TextWidth As Integer
         Dim itm As Integer
         Dim r As Integer
         Dim c As Integer
 
         If Form1.PrintDocument.DefaultPageSettings.Landscape = True Then
             section.PageSetup.Orientation = Orientation.Landscape
-            ' PrintDocument sizes and margins are in hundredths of an inch, so hp is too.
-            hp = Form1.PrintDocument.DefaultPageSettings.PaperSize.Height - (Form1.PrintDocument.DefaultPageSettings.Margins.Left) - (Form1.PrintDocument.DefaultPageSettings.Margins.Right)
+            ' PrintDocument sizes and margins are in hundredths of an inch, so TextWidth is too.
+            TextWidth = Form1.PrintDocument.DefaultPageSettings.PaperSize.Height - (Form1.PrintDocument.DefaultPageSettings.Margins.Left) - (Form1.PrintDocument.DefaultPageSettings.Margins.Right)
             section.PageSetup.FooterDistance = 0
             ' Hundredths of an inch become points through /100*72, so a 100 margin gives 72
             ' points, plus 13 more on the left.
@@ -78,9 +78,9 @@ Public Class PDFForm
 
         Else
             section.PageSetup.Orientation = Orientation.Portrait
-            ' In portrait hp is paper width less left and right margins, e.g. 850 - 100 - 100 =
+            ' In portrait TextWidth is paper width less left and right margins, e.g. 850 - 100 - 100 =
             ' 650, and the column widths are fitted to it.
-            hp = Form1.PrintDocument.DefaultPageSettings.PaperSize.Width - (Form1.PrintDocument.DefaultPageSettings.Margins.Left) - (Form1.PrintDocument.DefaultPageSettings.Margins.Right)
+            TextWidth = Form1.PrintDocument.DefaultPageSettings.PaperSize.Width - (Form1.PrintDocument.DefaultPageSettings.Margins.Left) - (Form1.PrintDocument.DefaultPageSettings.Margins.Right)
             ' This is 54 points, or 0.75 inch, in portrait, against 0 in landscape.
             section.PageSetup.FooterDistance = 54
             section.PageSetup.LeftMargin = (Form1.PrintDocument.DefaultPageSettings.Margins.Left / 100) * 72 +
@@ -142,7 +142,7 @@ Public Class PDFForm
 
         Dim colwidth() As Integer
 
-        colwidth = GetHeaderWidths(DG, DG.ColumnCount - 1, hp)
+        colwidth = GetHeaderWidths(DG, DG.ColumnCount - 1, TextWidth)
 
         ' Widths come back in hundredths of an inch and are converted to points.
         Dim column As Column = table.AddColumn(colwidth(0) / 100 * 72)
