@@ -1,6 +1,6 @@
 Imports NOAA_Report_Maker
 
-''' <summary>One short test a job of JOBS.md, through Form1's default instance as the program runs it.</summary>
+''' <summary>One short test for each thing a user does, through Form1's default instance as the program runs it.</summary>
 Public Class JobTests
 
     Private Shared Function Label(F As Form1, Month As String, Start As String) As String

@@ -1,6 +1,6 @@
 Imports NOAA_Report_Maker
 
-''' <summary>The rules and branches that the jobs rest on.</summary>
+''' <summary>The rules and branches that the user's actions rest on.</summary>
 Public Class RuleTests
 
     <Fact>
