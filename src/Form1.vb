@@ -137,7 +137,7 @@ Public Class Form1
 
             'Loop until we hit our end date
             While MoreRecords
-                'Read the first 8 bytes to see if the date of the record is for our day range
+                'Read the first 8 bytes to see if the date of the record is for our month
                 If Reader.BaseStream.Position < Reader.BaseStream.Length Then DateStamp = Reader.ReadDouble() Else DateStamp = NextMonthStart
                 'Use DateStamp to debug when needed.
                 If DateStamp >= MonthStart And DateStamp < NextMonthStart Then
