@@ -731,7 +731,7 @@ Public Class Form1
     End Sub
 
     Private Sub StationName_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles StationName.TextChanged, _
-        StaCity.TextChanged, StaElev.TextChanged, StaLat.TextChanged, StaLong.TextChanged, StaState.TextChanged, StaState.TextChanged
+        StaCity.TextChanged, StaElev.TextChanged, StaLat.TextChanged, StaLong.TextChanged, StaState.TextChanged
         ' Red marks station details that differ from the settings file.
         SaveStation.ForeColor = Drawing.Color.Red
     End Sub
